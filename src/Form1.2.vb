@@ -1,0 +1,424 @@
+Imports System.Net
+Imports System.IO
+Imports Microsoft.DirectX
+
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Private _ddsFilePath As String
+    Private _appFolder As String
+    Private _isAutoRefreshEnabled As Boolean
+    Private _scaleFactor As Single
+    Private _marker3XOffset As Integer
+    Private _marker3YOffset As Integer
+    Private _marker1XOffset As Integer
+    Private _marker1YOffset As Integer
+    Private _goalOffset As Integer
+    Private _goalSpacing As Integer
+    Private _goalDefaultX As Integer
+    Private _goalDefaultY As Integer
+    Private _goal2DefaultX As Integer
+    Private _goal2DefaultY As Integer
+    Private _goal1XOffset As Integer
+    Private _goal1YOffset As Integer
+    Private _goal2XOffset As Integer
+    Private _goal2YOffset As Integer
+    Private _posDefaultX As Integer
+    Private _posDefaultY As Integer
+
+    ''' <summary>
+    ''' Downloads only when the local copy is missing or its creation time differs from the server's
+    ''' Last-Modified. Network errors are not caught here, so they reach the caller.
+    ''' </summary>
+    Private Sub DownloadFileIfNewer(ByVal link As String, ByVal filename As String, ByVal path As String)
+
+        Dim bytesProcessed As Integer
+        ' The buffer holds 1025 bytes, but each read asks for at most 1024.
+        Dim chunk() As Byte = New Byte(1024) {}
+        Dim stream As BinaryReader
+        Dim file1 As FileStream
+        Dim currentRow As Integer = 1
+        Dim currentColumn As Integer = 0
+        Dim lastmOdifiedDate As String
+        Dim WebR As HttpWebRequest = WebRequest.Create(link)
+        ' The response is opened before the date check and is closed at the end even when no
+        ' download is needed.
+        Dim lastmOdifiedDateTime As HttpWebResponse = WebR.GetResponse()
+
+        Dim PathExists As Boolean = System.IO.Directory.Exists(path)
+        If PathExists = False Then
+            MkDir(path)
+        End If
+
+        lastmOdifiedDate = lastmOdifiedDateTime.LastModified
+
+        ' Because Or does not short-circuit, GetCreationTime also runs for a missing file; the
+        ' Exists test decides that case.
+        If (System.IO.File.GetCreationTime(path & "\" & filename)) <> lastmOdifiedDate _
+        Or Not System.IO.File.Exists(path & "\" & filename) Then
+            file1 = New FileStream(path & "\" & filename, FileMode.Create)
+            stream = New BinaryReader(lastmOdifiedDateTime.GetResponseStream)
+            Dim writeStream As New BinaryWriter(file1)
+            Do
+                currentRow += 1
+                If currentColumn > 131 Then
+                    currentColumn = 0
+                End If
+                If currentRow >= 37 Then
+                    currentRow = 1
+                    currentColumn += 1
+                End If
+                ' Read returns 0 only at the end of the stream. Writing 0 bytes on that last pass
+                ' changes nothing.
+                bytesProcessed = stream.Read(chunk, 0, 1024)
+                writeStream.Write(chunk, 0, bytesProcessed)
+            Loop While bytesProcessed <> 0
+            writeStream.Close()
+            stream.Close()
+            file1.Close()
+
+            ' The file is stamped with the server date so the next call sees it as current and
+            ' skips the download.
+            File.SetCreationTime(path & "\" & filename, lastmOdifiedDate)
+        End If
+        lastmOdifiedDateTime.Close()
+
+    End Sub
+
+    ''' <summary>
+    ''' Errors are swallowed, so callers cannot tell whether the PNG was written. If the delete
+    ''' succeeded and the conversion failed, no file is left.
+    ''' </summary>
+    Private Sub SaveImageAsPng(ByVal txt As String, ByVal destin As String)
+
+
+        Try
+
+            ' Dir$ returns an empty string when nothing matches, so only an existing file is
+            ' deleted.
+            Dim newFile As String = Dir$(destin)
+            If newFile <> "" Then
+                Try
+                    Kill(destin)
+                Catch
+                End Try
+            End If
+            Dim TryConvertImg As New Imgconverter(Me)
+            TryConvertImg.ConvertToImage(txt).Save(destin, System.Drawing.Imaging.ImageFormat.Png)
+            TryConvertImg.Dispose()
+        Catch
+        End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' Same delete-then-write pattern as SaveImageAsPng, with DDS output. Failures leave no sign
+    ''' beyond the missing or stale file.
+    ''' </summary>
+    Private Sub ConvertImageToFile(ByVal texturefile As String, ByVal destinationfile As String)
+
+        Try
+            Dim newFile As String = Dir$(destinationfile)
+            If newFile <> "" Then
+                Try
+                    Kill(destinationfile)
+                Catch
+                End Try
+            End If
+            Dim writefile As New Imgconverter(Me)
+            writefile.ConvertFile(texturefile, destinationfile, Direct3D.ImageFileFormat.Dds)
+            writefile.Dispose()
+        Catch err As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Feeds the converter command to a hidden shell through stdin. AutoFlush sends each line to
+    ''' the shell immediately.
+    ''' </summary>
+    Private Sub RunToolScript(ByVal textoPngimagetoTransformInTexture As String, ByVal texturefile As String, ByVal plyfile As String)
+
+        Try
+            Dim fi1 As Process = New Process()
+            With fi1.StartInfo
+                .FileName = Environ("cmd")
+                .CreateNoWindow = True
+                .RedirectStandardInput = True
+                .RedirectStandardOutput = True
+                .RedirectStandardError = True
+                .UseShellExecute = False
+            End With
+            fi1.Start()
+            Dim strCmd As String
+            Dim strLine As String
+            Dim strmstdin As StreamWriter
+            strmstdin = fi1.StandardInput
+            strmstdin.AutoFlush = True
+            Dim rdrstdout As StreamReader
+            rdrstdout = fi1.StandardOutput
+            Dim rdrerrout As StreamReader
+            rdrerrout = fi1.StandardError
+            strCmd = ""
+            strLine = ""
+            strmstdin.WriteLine(_ddsFilePath & " " & Chr(34))
+            strmstdin.WriteLine(_ddsFilePath & Chr(34) & " " & Chr(34) & _appFolder & "tools\meshconv.exe" & Chr(34) & " " & Chr(34) & textoPngimagetoTransformInTexture & Chr(34) & " " & Chr(34) _
+        & texturefile & Chr(34) & " " & Chr(34) & plyfile & Chr(34))
+            strmstdin.WriteLine("EXIT")
+            ' Blocks until a stdout line contains lowercase "exit" (the match is case-sensitive).
+            ' If output ends first, ReadLine yields Nothing and the exception falls to the Catch.
+            Do Until strCmd.IndexOf("exit", 0, strCmd.Length) <> -1
+                strCmd = rdrstdout.ReadLine
+                strLine = strLine + strCmd
+            Loop
+            strmstdin.WriteLine("exit")
+        Catch
+
+        End Try
+        ' Runs whether or not the tool step failed.
+        DeleteTempFiles()
+    End Sub
+
+    Private Sub CopyAndRunToolScript(ByVal modelImporter As String, ByVal externalModel As String, ByVal internalmodel As String)
+
+        Try
+            ' Skipping this when the source already is the target keeps the Kill below from
+            ' deleting the only copy. The match is an exact string comparison.
+            If externalModel <> (_appFolder & "media\meshes\" & internalmodel) Then
+
+                If Dir$(_appFolder & "media\meshes\" & internalmodel) <> "" Then
+                    Try
+                        Kill(_appFolder & "media\meshes\" & internalmodel)
+                    Catch
+                    End Try
+                End If
+
+                Try
+                    ' A failed copy is ignored, and the tool still runs on whatever is in
+                    ' media\meshes.
+                    FileCopy(externalModel, _appFolder & "media\meshes\" & internalmodel)
+                Catch
+                End Try
+            End If
+            Dim fi1 As Process = New Process()
+            With fi1.StartInfo
+                .FileName = Environ("cmd")
+                .CreateNoWindow = True
+                .RedirectStandardInput = True
+                .RedirectStandardOutput = True
+                .RedirectStandardError = True
+                .UseShellExecute = False
+            End With
+            fi1.Start()
+            Dim strCmd As String
+            Dim strLine As String
+            Dim strmstdin As StreamWriter
+            strmstdin = fi1.StandardInput
+            strmstdin.AutoFlush = True
+            Dim rdrstdout As StreamReader
+            rdrstdout = fi1.StandardOutput
+            Dim rdrerrout As StreamReader
+            rdrerrout = fi1.StandardError
+            strCmd = ""
+            strLine = ""
+            strmstdin.WriteLine(_ddsFilePath & " " & Chr(34))
+            strmstdin.WriteLine(_ddsFilePath & Chr(34) & " " & Chr(34) & _appFolder & "tools\meshconv.exe" & Chr(34) & " " & Chr(34) & modelImporter & Chr(34) & " " & Chr(34) _
+        & internalmodel & Chr(34))
+            strmstdin.WriteLine("EXIT")
+            Do Until strCmd.IndexOf("exit", 0, strCmd.Length) <> -1
+                strCmd = rdrstdout.ReadLine
+                strLine = strLine + strCmd
+            Loop
+            strmstdin.WriteLine("exit")
+
+        Catch
+        End Try
+        DeleteTempFiles()
+    End Sub
+
+    ''' <summary>
+    ''' sender is typed Object, so BringToFront is late-bound.
+    ''' </summary>
+    Private Sub ForwardLateCallToSender(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgelement2.Click, imgelement25.Click, imgelement18.Click
+        sender.BringToFront()
+    End Sub
+    ''' <summary>
+    ''' Fires on every mouse move. Dragging happens only while the left button is held.
+    ''' </summary>
+    Private Sub HandleScreenMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles imgelement2.MouseMove, imgelement25.MouseMove, goal2panel.MouseMove, goal1panel.MouseMove, team2panel.MouseMove, team1panel.MouseMove, timerpanel.MouseMove, imgelement18.MouseMove
+        Try
+            If e.Button = Windows.Forms.MouseButtons.Left Then
+                sender.BringToFront()
+                ' Cursor position in form coordinates minus the panel's location gives panel
+                ' coordinates, provided the panel sits directly on the form. The element's
+                ' top-left corner jumps to the cursor.
+                Dim xnow As Integer = Me.PointToClient(System.Windows.Forms.Cursor.Position).X - Me.fifascreenpanel.Location.X
+                Dim ynow As Integer = Me.PointToClient(System.Windows.Forms.Cursor.Position).Y - Me.fifascreenpanel.Location.Y
+                sender.Location = New Point(xnow, ynow)
+                ' Setting the inputs raises ValueChanged, which relays the layout from the rounded
+                ' values, so a dragged element snaps to the scale grid.
+                UpdatePositionInputs()
+            End If
+        Catch
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Converts preview pixels back to screen units: location / _scaleFactor, rounded, minus the
+    ''' element's offset. With scale 0.5, X 200 and offset 30, the value is 370.
+    ''' </summary>
+    Private Sub UpdatePositionInputs()
+
+        Try
+            ' Math.Round rounds halves to even, so 2.5 becomes 2. A value outside a control's
+            ' Minimum or Maximum throws, and the fields after it stay unchanged.
+            Me.positionsgr1x.Value = Math.Round(Me.imgelement18.Location.X / _scaleFactor) - _marker1XOffset
+            Me.positionsgr1y.Value = Math.Round(Me.imgelement18.Location.Y / _scaleFactor) - _marker1YOffset
+            Me.positionsgr2x.Value = Math.Round(Me.imgelement2.Location.X / _scaleFactor) - _goalOffset
+            Me.positionsgr2y.Value = Math.Round(Me.imgelement2.Location.Y / _scaleFactor) - _goalSpacing
+            Me.positionsgr3x.Value = Math.Round(Me.imgelement25.Location.X / _scaleFactor) - _marker3XOffset
+            Me.positionsgr3y.Value = Math.Round(Me.imgelement25.Location.Y / _scaleFactor) - _marker3YOffset
+
+            Me.posteam1x.Value = Math.Round(Me.team1panel.Location.X / _scaleFactor) - _goalDefaultX
+            Me.posteam1y.Value = Math.Round(Me.team1panel.Location.Y / _scaleFactor) - _goalDefaultY
+            Me.posteam2x.Value = Math.Round(Me.team2panel.Location.X / _scaleFactor) - _goal2DefaultX
+            Me.posteam2y.Value = Math.Round(Me.team2panel.Location.Y / _scaleFactor) - _goal2DefaultY
+
+            Me.goal1x.Value = Math.Round(Me.goal1panel.Location.X / _scaleFactor) - _goal1XOffset
+            Me.goal1y.Value = Math.Round(Me.goal1panel.Location.Y / _scaleFactor) - _goal1YOffset
+            Me.goal2x.Value = Math.Round(Me.goal2panel.Location.X / _scaleFactor) - _goal2XOffset
+            Me.goal2y.Value = Math.Round(Me.goal2panel.Location.Y / _scaleFactor) - _goal2YOffset
+            Me.timerx.Value = Math.Round(Me.timerpanel.Location.X / _scaleFactor) - _posDefaultX
+            Me.timery.Value = Math.Round(Me.timerpanel.Location.Y / _scaleFactor) - _posDefaultY
+        Catch
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Inverse of UpdatePositionInputs: (value + offset) * _scaleFactor. 370 + 30 = 400, and 400 *
+    ''' 0.5 gives 200. Each element must use the same offset pair in both methods, or positions
+    ''' drift with every round trip.
+    ''' </summary>
+    Private Sub ApplyPositionInputsToLayout()
+        Try
+            Me.imgelement18.Location = New Point(Math.Round(Convert.ToSingle(Me.positionsgr1x.Value + Me._marker1XOffset) * _scaleFactor), Math.Round(Convert.ToSingle(Me.positionsgr1y.Value + Me._marker1YOffset) * _scaleFactor))
+            Me.imgelement2.Location = New Point(Math.Round(Convert.ToSingle(Me.positionsgr2x.Value + Me._goalOffset) * _scaleFactor), Math.Round(Convert.ToSingle(Me.positionsgr2y.Value + Me._goalSpacing) * _scaleFactor))
+            Me.imgelement25.Location = New Point(Math.Round(Convert.ToSingle(Me.positionsgr3x.Value + Me._marker3XOffset) * _scaleFactor), Math.Round(Convert.ToSingle(Me.positionsgr3y.Value + Me._marker3YOffset) * _scaleFactor))
+            Me.team1panel.Location = New Point(Math.Round(Convert.ToSingle(Me.posteam1x.Value + Me._goalDefaultX) * _scaleFactor), Math.Round(Convert.ToSingle(Me.posteam1y.Value + Me._goalDefaultY) * _scaleFactor))
+            Me.team2panel.Location = New Point(Math.Round(Convert.ToSingle(Me.posteam2x.Value + Me._goal2DefaultX) * _scaleFactor), Math.Round(Convert.ToSingle(Me.posteam2y.Value + Me._goal2DefaultY) * _scaleFactor))
+            Me.goal1panel.Location = New Point(Math.Round(Convert.ToSingle(Me.goal1x.Value + Me._goal1XOffset) * _scaleFactor), Math.Round(Convert.ToSingle(Me.goal1y.Value + Me._goal1YOffset) * _scaleFactor))
+            Me.goal2panel.Location = New Point(Math.Round(Convert.ToSingle(Me.goal2x.Value + Me._goal2XOffset) * _scaleFactor), Math.Round(Convert.ToSingle(Me.goal2y.Value + Me._goal2YOffset) * _scaleFactor))
+            Me.timerpanel.Location = New Point(Math.Round(Convert.ToSingle(Me.timerx.Value + Me._posDefaultX) * _scaleFactor), Math.Round(Convert.ToSingle(Me.timery.Value + Me._posDefaultY) * _scaleFactor))
+
+            ' Font sizes are scaled and truncated to whole points. A size that rounds to 0 makes
+            ' the Font constructor throw, and the remaining fonts keep their old size.
+            Me.team1panel.Font = New Drawing.Font(Me.team1panel.Font.Name, CInt(Math.Round(Convert.ToSingle(Me.teamsize.Value) * _scaleFactor)), Me.team1panel.Font.Style)
+            Me.team2panel.Font = New Drawing.Font(Me.team2panel.Font.Name, CInt(Math.Round(Convert.ToSingle(Me.teamsize.Value) * _scaleFactor)), Me.team2panel.Font.Style)
+            Me.goal1panel.Font = New Drawing.Font(Me.goal1panel.Font.Name, CInt(Math.Round(Convert.ToSingle(Me.goalsize.Value) * _scaleFactor)), Me.goal1panel.Font.Style)
+            Me.goal2panel.Font = New Drawing.Font(Me.goal2panel.Font.Name, CInt(Math.Round(Convert.ToSingle(Me.goalsize.Value) * _scaleFactor)), Me.goal2panel.Font.Style)
+            Me.timerpanel.Font = New Drawing.Font(Me.timerpanel.Font.Name, CInt(Math.Round(Convert.ToSingle(Me.timersize.Value) * _scaleFactor)), Me.timerpanel.Font.Style)
+        Catch
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Resolution changes redraw the preview only while auto-refresh is on.
+    ''' </summary>
+    Private Sub HandleAutoRefresh(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles resolutionheight.ValueChanged, resolutionwidth.ValueChanged
+        Try
+            If _isAutoRefreshEnabled = True Then
+                RefreshPreview()
+            End If
+        Catch
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Any position or size change relays every element, not just the one that changed.
+    ''' </summary>
+    Private Sub HandlePositionInputChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles positionsgr3y.ValueChanged, positionsgr3x.ValueChanged, positionsgr2y.ValueChanged, positionsgr2x.ValueChanged, positionsgr1y.ValueChanged, positionsgr1x.ValueChanged, timery.ValueChanged, timerx.ValueChanged, goal2y.ValueChanged, goal2x.ValueChanged, posteam2x.ValueChanged, posteam2y.ValueChanged, goal1y.ValueChanged, goal1x.ValueChanged, posteam1y.ValueChanged, posteam1x.ValueChanged, timersize.ValueChanged, goalsize.ValueChanged, teamsize.ValueChanged
+        Try
+            ApplyPositionInputsToLayout()
+        Catch
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Clicking a position field raises its element so it stays visible while it is being edited.
+    ''' </summary>
+    Private Sub BringMarker1ToFront(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles positionsgr1y.Click, positionsgr1x.Click
+        Try
+            Me.imgelement18.BringToFront()
+        Catch
+        End Try
+    End Sub
+
+    Private Sub BringMarker2ToFront(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles positionsgr2y.Click, positionsgr2x.Click
+        Try
+            Me.imgelement2.BringToFront()
+        Catch
+        End Try
+    End Sub
+
+    Private Sub BringMarker3ToFront(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles positionsgr3y.Click, positionsgr3x.Click
+        Try
+            Me.imgelement25.BringToFront()
+        Catch
+        End Try
+    End Sub
+
+    Private Sub BringTeam1LabelToFront(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles posteam1y.Click, posteam1x.Click
+        Try
+            Me.team1panel.BringToFront()
+        Catch
+        End Try
+    End Sub
+
+    Private Sub BringTeam2LabelToFront(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles posteam2x.Click, posteam2y.Click
+        Try
+            Me.team2panel.BringToFront()
+        Catch
+        End Try
+    End Sub
+
+    Private Sub BringGoal1LabelToFront(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles goal1y.Click, goal1x.Click
+        Try
+            Me.goal1panel.BringToFront()
+        Catch
+        End Try
+    End Sub
+
+    Private Sub BringGoal2LabelToFront(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles goal2y.Click, goal2x.Click
+        Try
+            Me.goal2panel.BringToFront()
+        Catch
+        End Try
+    End Sub
+
+    Private Sub BringTimerLabelToFront(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timery.Click, timerx.Click
+        Try
+            Me.timerpanel.BringToFront()
+        Catch
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The enabled state of posteam1x gates colour editing. Both team labels always share one
+    ''' colour.
+    ''' </summary>
+    Private Sub PickTeamLabelColors(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles teamcolor.Click
+        Try
+            If Me.posteam1x.Enabled = True Then
+                ' The dialog starts at the current colour, so Cancel leaves the colour unchanged
+                ' even though the result is not checked.
+                Me.ColorDialog1.Color = sender.Color
+                Me.ColorDialog1.ShowDialog()
+                sender.Color = Me.ColorDialog1.Color
+                Me.team1panel.ForeColor = sender.Color
+                Me.team2panel.ForeColor = sender.Color
+                InvertPanelColors()
+            End If
+        Catch
+        End Try
+    End Sub
+
+End Class

@@ -5,26 +5,7 @@ Imports Microsoft.DirectX
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private _ddsFilePath As String
-    Private _appFolder As String
-    Private _isAutoRefreshEnabled As Boolean
-    Private _scaleFactor As Single
-    Private _marker3XOffset As Integer
-    Private _marker3YOffset As Integer
-    Private _marker1XOffset As Integer
-    Private _marker1YOffset As Integer
-    Private _goalOffset As Integer
-    Private _goalSpacing As Integer
-    Private _goalDefaultX As Integer
-    Private _goalDefaultY As Integer
-    Private _goal2DefaultX As Integer
-    Private _goal2DefaultY As Integer
-    Private _goal1XOffset As Integer
-    Private _goal1YOffset As Integer
-    Private _goal2XOffset As Integer
-    Private _goal2YOffset As Integer
-    Private _posDefaultX As Integer
-    Private _posDefaultY As Integer
+    Private _appFolder As String = Application.StartupPath & "\"
 
     ''' <summary>
     ''' Downloads only when the local copy is missing or its creation time differs from the server's
@@ -254,8 +235,8 @@ Partial Public Class Form1
                 Dim xnow As Integer = Me.PointToClient(System.Windows.Forms.Cursor.Position).X - Me.fifascreenpanel.Location.X
                 Dim ynow As Integer = Me.PointToClient(System.Windows.Forms.Cursor.Position).Y - Me.fifascreenpanel.Location.Y
                 sender.Location = New Point(xnow, ynow)
-                ' Setting the inputs raises ValueChanged, which relays the layout from the rounded
-                ' values, so a dragged element snaps to the scale grid.
+                ' The inputs are all read from the locations first, then the layout is relaid once
+                ' from the rounded values, so a dragged element snaps to the scale grid.
                 UpdatePositionInputs()
             End If
         Catch
@@ -268,6 +249,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub UpdatePositionInputs()
 
+        _isUpdatingPositionInputs = True
         Try
             ' Math.Round rounds halves to even, so 2.5 becomes 2. A value outside a control's
             ' Minimum or Maximum throws, and the fields after it stay unchanged.
@@ -291,6 +273,8 @@ Partial Public Class Form1
             Me.timery.Value = Math.Round(Me.timerpanel.Location.Y / _scaleFactor) - _posDefaultY
         Catch
         End Try
+        _isUpdatingPositionInputs = False
+        ApplyPositionInputsToLayout()
     End Sub
 
     ''' <summary>
@@ -321,6 +305,15 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
+    ''' Sizes the preview to the resolution at the current scale and lays the elements out again.
+    ''' The screenshot fills the panel, so it follows.
+    ''' </summary>
+    Private Sub RefreshPreview()
+        fifascreenpanel.Size = New Size(Math.Round(Convert.ToSingle(resolutionwidth.Value) * _scaleFactor), Math.Round(Convert.ToSingle(resolutionheight.Value) * _scaleFactor))
+        ApplyPositionInputsToLayout()
+    End Sub
+
+    ''' <summary>
     ''' Resolution changes redraw the preview only while auto-refresh is on.
     ''' </summary>
     Private Sub HandleAutoRefresh(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles resolutionheight.ValueChanged, resolutionwidth.ValueChanged
@@ -337,6 +330,9 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub HandlePositionInputChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles positionsgr3y.ValueChanged, positionsgr3x.ValueChanged, positionsgr2y.ValueChanged, positionsgr2x.ValueChanged, positionsgr1y.ValueChanged, positionsgr1x.ValueChanged, timery.ValueChanged, timerx.ValueChanged, goal2y.ValueChanged, goal2x.ValueChanged, posteam2x.ValueChanged, posteam2y.ValueChanged, goal1y.ValueChanged, goal1x.ValueChanged, posteam1y.ValueChanged, posteam1x.ValueChanged, timersize.ValueChanged, goalsize.ValueChanged, teamsize.ValueChanged
         Try
+            ' While UpdatePositionInputs reads the locations, a relayout would move the elements
+            ' it has not read yet.
+            If _isUpdatingPositionInputs Then Exit Sub
             ApplyPositionInputsToLayout()
         Catch
         End Try

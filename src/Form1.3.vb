@@ -4,6 +4,7 @@ Imports Microsoft.VisualBasic.FileIO
 Imports Microsoft.DirectX
 Imports Microsoft.DirectX.Direct3D
 Imports System.Drawing.Imaging
+Imports ResourceStrings
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
@@ -156,6 +157,36 @@ Partial Public Class Form1
             Return False
         End Try
     End Function
+
+    ''' <summary>
+    ''' Takes out of the working copy of the package the files that saving puts into it, under the
+    ''' same names.
+    ''' </summary>
+    Private Sub openscoreboardp1()
+        RunToolScript(_workFolder & "\melvifen_sb\" & _loadPath, "\melvifen_sb\outside.jpg", _workFolder & "\melvifen_sb\outside.dds")
+        RunToolScript(_workFolder & "\melvifen_sb\" & _loadPath, "\melvifen_sb\inside.jpg", _workFolder & "\melvifen_sb\inside.dds")
+        RunToolScript(_workFolder & "\melvifen_sb\" & _loadPath, "scoreboard", _workFolder & "\melvifen_sb\scoreboard.xml")
+        RunToolScript(_workingFolder & RegistryStrings.Dec(9022) & _loadPath, RegistryStrings.Dec(9028), _workingFolder & RegistryStrings.Dec(9034))
+    End Sub
+
+    ''' <summary>
+    ''' Shows in each element the texture that its import buttons write into the work folder. A
+    ''' missing or unreadable file leaves the element as it was.
+    ''' </summary>
+    Private Sub openscoreboardp2()
+        ShowTexture(imgelement18, "outside")
+        ShowTexture(imgelement2, RegistryStrings.Dec(8882))
+        ShowTexture(imgelement25, RegistryStrings.Dec(8894))
+    End Sub
+
+    Private Sub ShowTexture(ByVal element As PictureBox, ByVal ddsname As String)
+        Try
+            Dim converter As New Imgconverter(Me)
+            element.Image = converter.ConvertToImage(_workFolder & "\melvifen_sb\" & ddsname)
+            converter.Dispose()
+        Catch
+        End Try
+    End Sub
 
     ''' <summary>
     ''' Each file is checked and deleted on its own, so a missing or locked file does not stop the

@@ -307,8 +307,8 @@ Partial Public Class Form1
                     ' These steps run in this order: old images are cleared, module files are
                     ' extracted, previews are loaded, and the layout is read last.
                     DeleteOldImageFiles()
-                    ExtractModuleFiles()
-                    LoadPreviewImages()
+                    openscoreboardp1()
+                    openscoreboardp2()
                     LoadLayoutFromFile()
                     imgelement25.BringToFront()
                 Catch
@@ -324,6 +324,16 @@ Partial Public Class Form1
         End Try
         ' Runs whether the dialog was accepted, cancelled or threw.
         DeleteTempFiles()
+    End Sub
+    ''' <summary>
+    ''' Writes the program's embedded resource of that name to a file of the same name in path.
+    ''' </summary>
+    Private Sub ExtractResource(ByVal path As String, ByVal name As String)
+        Using resource As System.IO.Stream = GetType(Form1).Assembly.GetManifestResourceStream(GetType(Form1), name)
+            Using file As New System.IO.FileStream(path & name, System.IO.FileMode.Create)
+                resource.CopyTo(file)
+            End Using
+        End Using
     End Sub
     Private Sub DeleteTempFiles()
         Try

@@ -5,8 +5,6 @@ Imports Microsoft.DirectX.Direct3D
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Dim _scalePercent As Integer
-
     ''' <summary>
     ''' The sender arrives as e, and Checked is resolved late-bound at run time. Only a sender with
     ''' a Checked property works here.

@@ -9,119 +9,6 @@ Partial Public Class Form1
     'Wird vom Windows Form-Designer benötigt.
     Private _components As System.ComponentModel.IContainer
 
-    ''' <summary>
-    ''' Assigning to a WithEvents field unhooks its Handles methods from the old control and hooks
-    ''' them to the new one, so replacing a control keeps its event handlers.
-    ''' </summary>
-    Friend WithEvents _fifaScreen As System.Windows.Forms.PictureBox
-    Friend WithEvents _imgElement2 As System.Windows.Forms.PictureBox
-    Friend WithEvents _imgElement25 As System.Windows.Forms.PictureBox
-    Friend WithEvents _fifaScreenPanel As System.Windows.Forms.Panel
-    Friend WithEvents _groupBox2 As System.Windows.Forms.GroupBox
-    Friend WithEvents _label9 As System.Windows.Forms.Label
-    Friend WithEvents _label10 As System.Windows.Forms.Label
-    Friend WithEvents _positionGr3Y As System.Windows.Forms.NumericUpDown
-    Friend WithEvents _label11 As System.Windows.Forms.Label
-    Friend WithEvents _positionGr3X As System.Windows.Forms.NumericUpDown
-    Friend WithEvents _label6 As System.Windows.Forms.Label
-    Friend WithEvents _label7 As System.Windows.Forms.Label
-    Friend WithEvents _positionGr2Y As System.Windows.Forms.NumericUpDown
-    Friend WithEvents _label8 As System.Windows.Forms.Label
-    Friend WithEvents _positionGr2X As System.Windows.Forms.NumericUpDown
-    Friend WithEvents _label5 As System.Windows.Forms.Label
-    Friend WithEvents _label3 As System.Windows.Forms.Label
-    Friend WithEvents _positionGr1Y As System.Windows.Forms.NumericUpDown
-    Friend WithEvents _label4 As System.Windows.Forms.Label
-    Friend WithEvents _positionGr1X As System.Windows.Forms.NumericUpDown
-    Friend WithEvents _teamColor As System.Windows.Forms.Panel
-    Friend WithEvents _colorDialog1 As System.Windows.Forms.ColorDialog
-    Friend WithEvents _groupBox3 As System.Windows.Forms.GroupBox
-    Friend WithEvents _exportPngButton1 As System.Windows.Forms.Button
-    Friend WithEvents _importPngButton1 As System.Windows.Forms.Button
-    Friend WithEvents _openFileDialog1 As System.Windows.Forms.OpenFileDialog
-    Friend WithEvents _exportPngButton3 As System.Windows.Forms.Button
-    Friend WithEvents _importPngButton3 As System.Windows.Forms.Button
-    Friend WithEvents _exportPngButton2 As System.Windows.Forms.Button
-    Friend WithEvents _importPngButton2 As System.Windows.Forms.Button
-    Friend WithEvents _panel1 As System.Windows.Forms.Panel
-    Friend WithEvents _statusLabel As System.Windows.Forms.Label
-    Friend WithEvents _label12 As System.Windows.Forms.Label
-    Friend WithEvents _progressBarTextLabel As System.Windows.Forms.Label
-    Friend WithEvents _groupBox4 As System.Windows.Forms.GroupBox
-    Friend WithEvents _creditsButton As System.Windows.Forms.Button
-    Friend WithEvents _velbeTroEditingButton As System.Windows.Forms.Button
-    Friend WithEvents _helpButton As System.Windows.Forms.Button
-    Friend WithEvents _saveButton As System.Windows.Forms.Button
-    Friend WithEvents _openButton As System.Windows.Forms.Button
-    Friend WithEvents _label13 As System.Windows.Forms.Label
-    Friend WithEvents _label2 As System.Windows.Forms.Label
-    Friend WithEvents _resolutionHeight As System.Windows.Forms.NumericUpDown
-    Friend WithEvents _label1 As System.Windows.Forms.Label
-    Friend WithEvents _resolutionWidth As System.Windows.Forms.NumericUpDown
-    Friend WithEvents _timer1 As System.Windows.Forms.Timer
-    Friend WithEvents _saveFileDialog1 As System.Windows.Forms.SaveFileDialog
-    Friend WithEvents _newButton As System.Windows.Forms.Button
-    Friend WithEvents _exportDdsButton3 As System.Windows.Forms.Button
-    Friend WithEvents _importDdsButton3 As System.Windows.Forms.Button
-    Friend WithEvents _exportDdsButton2 As System.Windows.Forms.Button
-    Friend WithEvents _importDdsButton2 As System.Windows.Forms.Button
-    Friend WithEvents _exportDdsButton1 As System.Windows.Forms.Button
-    Friend WithEvents _importDdsButton1 As System.Windows.Forms.Button
-    Friend WithEvents _label26 As System.Windows.Forms.Label
-    Friend WithEvents _label27 As System.Windows.Forms.Label
-    Friend WithEvents _timerY As System.Windows.Forms.NumericUpDown
-    Friend WithEvents _label28 As System.Windows.Forms.Label
-    Friend WithEvents _timerX As System.Windows.Forms.NumericUpDown
-    Friend WithEvents _label23 As System.Windows.Forms.Label
-    Friend WithEvents _label24 As System.Windows.Forms.Label
-    Friend WithEvents _goal2Y As System.Windows.Forms.NumericUpDown
-    Friend WithEvents _label25 As System.Windows.Forms.Label
-    Friend WithEvents _goal2X As System.Windows.Forms.NumericUpDown
-    Friend WithEvents _label14 As System.Windows.Forms.Label
-    Friend WithEvents _posTeam2X As System.Windows.Forms.NumericUpDown
-    Friend WithEvents _label15 As System.Windows.Forms.Label
-    Friend WithEvents _label16 As System.Windows.Forms.Label
-    Friend WithEvents _posTeam2Y As System.Windows.Forms.NumericUpDown
-    Friend WithEvents _label17 As System.Windows.Forms.Label
-    Friend WithEvents _label18 As System.Windows.Forms.Label
-    Friend WithEvents _goal1Y As System.Windows.Forms.NumericUpDown
-    Friend WithEvents _label19 As System.Windows.Forms.Label
-    Friend WithEvents _goal1X As System.Windows.Forms.NumericUpDown
-    Friend WithEvents _label20 As System.Windows.Forms.Label
-    Friend WithEvents _label21 As System.Windows.Forms.Label
-    Friend WithEvents _posTeam1Y As System.Windows.Forms.NumericUpDown
-    Friend WithEvents _label22 As System.Windows.Forms.Label
-    Friend WithEvents _posTeam1X As System.Windows.Forms.NumericUpDown
-    Friend WithEvents _timerColor As System.Windows.Forms.Panel
-    Friend WithEvents _goalColor As System.Windows.Forms.Panel
-    Friend WithEvents _goal2Panel As System.Windows.Forms.Label
-    Friend WithEvents _goal1Panel As System.Windows.Forms.Label
-    Friend WithEvents _team2Panel As System.Windows.Forms.Label
-    Friend WithEvents _team1Panel As System.Windows.Forms.Label
-    Friend WithEvents _timerPanel As System.Windows.Forms.Label
-    Friend WithEvents _showTimeGraphic As System.Windows.Forms.CheckBox
-    Friend WithEvents _showTeam1 As System.Windows.Forms.CheckBox
-    Friend WithEvents _showTv As System.Windows.Forms.CheckBox
-    Friend WithEvents _showSbTexture As System.Windows.Forms.CheckBox
-    Friend WithEvents _showTimer As System.Windows.Forms.CheckBox
-    Friend WithEvents _showGoal2 As System.Windows.Forms.CheckBox
-    Friend WithEvents _showGoal1 As System.Windows.Forms.CheckBox
-    Friend WithEvents _showTeam2 As System.Windows.Forms.CheckBox
-    Friend WithEvents _timerSize As System.Windows.Forms.NumericUpDown
-    Friend WithEvents _label31 As System.Windows.Forms.Label
-    Friend WithEvents _label30 As System.Windows.Forms.Label
-    Friend WithEvents _label29 As System.Windows.Forms.Label
-    Friend WithEvents _panel2 As System.Windows.Forms.Panel
-    Friend WithEvents _goalSize As System.Windows.Forms.NumericUpDown
-    Friend WithEvents _teamSize As System.Windows.Forms.NumericUpDown
-    Friend WithEvents _panel3 As System.Windows.Forms.Panel
-    Friend WithEvents _addToAllYValues As System.Windows.Forms.Button
-    Friend WithEvents _addToAllXValues As System.Windows.Forms.Button
-    Friend WithEvents _valueForAllValues As System.Windows.Forms.NumericUpDown
-    Friend WithEvents _presentationSize As System.Windows.Forms.NumericUpDown
-    Friend WithEvents _label32 As System.Windows.Forms.Label
-    Friend WithEvents _imgElement18 As System.Windows.Forms.PictureBox
-
     'Version
     Public Const programmversion As String = "2.0.0.0"
 
@@ -148,6 +35,7 @@ Partial Public Class Form1
         InitializeComponent()
 
         ' Fügen Sie Initialisierungen nach dem InitializeComponent()-Aufruf hinzu.
+        SetControlsEnabled(False)
     End Sub
 
     ''' <summary>
@@ -178,6 +66,7 @@ Partial Public Class Form1
     Dim _savePath As String = ""
     Dim _loadPath As String = ""
     Dim _isAutoRefreshEnabled As Boolean = False
+    Dim _isUpdatingPositionInputs As Boolean = False
     ''' <summary>
     ''' Holds (0, 0) until it is assigned.
     ''' </summary>
@@ -188,6 +77,8 @@ Partial Public Class Form1
     ''' program runs is not picked up.
     ''' </summary>
     Dim _desktopPath As String = My.Computer.FileSystem.SpecialDirectories.Desktop
+    Dim _workFolder As String = Application.StartupPath
+    Dim _workingFolder As String = Application.StartupPath
     Dim _scalePercent As Integer = 50
     ''' <summary>
     ''' Evaluated once, when the form is created, so later changes to _scalePercent leave this at

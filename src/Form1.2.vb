@@ -404,13 +404,13 @@ Partial Public Class Form1
     Private Sub PickTeamLabelColors(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles teamcolor.Click
         Try
             If Me.posteam1x.Enabled = True Then
-                ' The dialog starts at the current colour, so Cancel leaves the colour unchanged
-                ' even though the result is not checked.
-                Me.ColorDialog1.Color = sender.Color
-                Me.ColorDialog1.ShowDialog()
-                sender.Color = Me.ColorDialog1.Color
-                Me.team1panel.ForeColor = sender.Color
-                Me.team2panel.ForeColor = sender.Color
+                ' The dialog starts at the current colour. Cancel leaves everything as it was, even
+                ' where the dialog has already taken the colour that was clicked.
+                Me.ColorDialog1.Color = sender.BackColor
+                If Me.ColorDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
+                sender.BackColor = Me.ColorDialog1.Color
+                Me.team1panel.ForeColor = sender.BackColor
+                Me.team2panel.ForeColor = sender.BackColor
                 InvertPanelColors()
             End If
         Catch

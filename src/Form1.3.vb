@@ -10,20 +10,18 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Only acts once a package is open, because goal1x is enabled only by
-    ''' SetControlsEnabled(True). Any exception, including one from turning the button text into a
-    ''' colour, ends the handler silently.
+    ''' SetControlsEnabled(True). Any exception ends the handler silently.
     ''' </summary>
     Private Sub PickGoalColors(ByVal sender As Object, ByVal e As System.EventArgs) Handles goalcolor.Click
         Try
             If goal1x.Enabled = True Then
-                ' The dialog starts from the colour stored in the button's own text, so it reopens
-                ' on the last choice.
-                ColorDialog1.Color = sender.Text
-                ColorDialog1.ShowDialog()
-                sender.Text = ColorDialog1.Color
+                ' The dialog starts from the swatch's own colour, so it reopens on the last choice.
+                ColorDialog1.Color = sender.BackColor
+                If ColorDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
+                sender.BackColor = ColorDialog1.Color
                 ' Both goal panels always share one colour.
-                goal1panel.ForeColor = sender.Text
-                goal2panel.ForeColor = sender.Text
+                goal1panel.ForeColor = sender.BackColor
+                goal2panel.ForeColor = sender.BackColor
                 InvertPanelColors()
             End If
         Catch
@@ -37,10 +35,10 @@ Partial Public Class Form1
     Private Sub PickTimerColor(ByVal sender As Object, ByVal e As System.EventArgs) Handles timercolor.Click
         Try
             If timerx.Enabled = True Then
-                ColorDialog1.Color = sender.Text
-                ColorDialog1.ShowDialog()
-                sender.Text = ColorDialog1.Color
-                timerpanel.ForeColor = sender.Text
+                ColorDialog1.Color = sender.BackColor
+                If ColorDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
+                sender.BackColor = ColorDialog1.Color
+                timerpanel.ForeColor = sender.BackColor
                 InvertPanelColors()
             End If
         Catch

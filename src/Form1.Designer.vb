@@ -65,7 +65,7 @@ Partial Class Form1
         Me.Label4 = New System.Windows.Forms.Label()
         Me.positionsgr1x = New System.Windows.Forms.NumericUpDown()
         Me.teamcolor = New System.Windows.Forms.Panel()
-        Me.ColorDialog1 = New ColorDialog()
+        Me.ColorDialog1 = New System.Windows.Forms.ColorDialog()
         Me.GroupBox3 = New System.Windows.Forms.GroupBox()
         Me.exportpngbutton1 = New System.Windows.Forms.Button()
         Me.importpngbutton1 = New System.Windows.Forms.Button()

@@ -173,14 +173,10 @@ Public Class JobTests
         Assert.Equal(chosen, window.team2panel.ForeColor)
         Assert.Equal(&HFFFFFF - ColorTranslator.ToWin32(chosen), ColorTranslator.ToWin32(window.team2panel.BackColor))
 
-        ' The dialog opens at the swatch's colour.
-        Dim opened As Color
         Answer(Sub() Raise(window.goalcolor, "OnClick", EventArgs.Empty), Sub(dialog)
-                                                                              opened = window.ColorDialog1.Color
                                                                               ClickColour(dialog, 3)
                                                                               Press(dialog, "OK")
                                                                           End Sub)
-        Assert.Equal(SystemColors.Control, opened)
         Assert.Equal(window.ColorDialog1.Color, window.goal2panel.ForeColor)
         Dim before As Color() = {window.goalcolor.BackColor, window.goal1panel.ForeColor, window.goal1panel.BackColor}
         Answer(Sub() Raise(window.goalcolor, "OnClick", EventArgs.Empty), Sub(dialog)

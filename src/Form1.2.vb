@@ -122,7 +122,7 @@ Partial Public Class Form1
         Try
             Dim fi1 As Process = New Process()
             With fi1.StartInfo
-                .FileName = Environ("cmd")
+                .FileName = Environ("ComSpec")
                 .CreateNoWindow = True
                 .RedirectStandardInput = True
                 .RedirectStandardOutput = True
@@ -182,7 +182,7 @@ Partial Public Class Form1
             End If
             Dim fi1 As Process = New Process()
             With fi1.StartInfo
-                .FileName = Environ("cmd")
+                .FileName = Environ("ComSpec")
                 .CreateNoWindow = True
                 .RedirectStandardInput = True
                 .RedirectStandardOutput = True

@@ -64,6 +64,23 @@ Friend Module Driver
         Return dialog
     End Function
 
+    ''' <summary>
+    ''' Runs run with ComSpec pointing at a command shell that logs the second line it is sent, the
+    ''' tool's command line, answers "exit" and ends. Returns the logged lines.
+    ''' </summary>
+    Friend Function ToolCommands(ByVal run As Action) As String()
+        Dim shell As String = Path.Combine(NewFolder(), "shell")
+        IO.File.WriteAllText(shell, "#!/bin/sh" & vbLf & "read -r a; read -r b; printf '%s\n' ""$b"" >> ""$0.log""; echo exit" & vbLf)
+        Process.Start("chmod", "+x " & shell).WaitForExit()
+        Environment.SetEnvironmentVariable("ComSpec", shell)
+        Try
+            run()
+        Finally
+            Environment.SetEnvironmentVariable("ComSpec", Nothing)
+        End Try
+        Return If(IO.File.Exists(shell & ".log"), IO.File.ReadAllLines(shell & ".log"), {})
+    End Function
+
     Friend Function ChooseFile(ByVal path As String) As Action(Of Form)
         Return Sub(dialog)
                    dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path

@@ -44,6 +44,11 @@ Public Class JobTests
         Assert.Equal(400D, window.positionsgr2x.Value)
         Assert.Equal(700D, window.positionsgr3y.Value)
         Assert.Equal(New Point(360, 115), window.imgelement2.Location)
+
+        ' The package tool runs through the command shell, once for each file taken out.
+        Dim commands As String() = ToolCommands(Sub() OpenPackage(window))
+        Assert.Equal(4, commands.Length)
+        Assert.Contains("tools\meshconv.exe"" """ & Application.StartupPath & "\melvifen_sb\match.fhlsb"" ""\melvifen_sb\outside.jpg""", commands(0))
         window.Close()
     End Sub
 
@@ -55,9 +60,11 @@ Public Class JobTests
         Dim status As New List(Of String)
         AddHandler window.statuslabel.TextChanged, Sub() status.Add(window.statuslabel.Text)
         ' The layout file's name is hidden, so saving it reports an error: close that message.
-        Answer(AddressOf window.savebutton.PerformClick, Sub(message) message.Close())
+        Dim commands As String() = ToolCommands(Sub() Answer(AddressOf window.savebutton.PerformClick, Sub(message) message.Close()))
         Assert.Equal("scoreboard package", File.ReadAllText(package))
         Assert.Equal({"saving now...", "melvifen is waiting for you"}, status)
+        Assert.Equal(5, commands.Length)
+        Assert.Contains("tools\meshconv.exe"" """ & Application.StartupPath & "\melvifen_sb\match.fhlsb"" ""\melvifen_sb\outside.jpg""", commands(0))
         window.Close()
     End Sub
 

@@ -306,7 +306,8 @@ Partial Public Class Form1
             statuslabel.Refresh()
             ' The original package is deleted here. It is written again only by the final FileCopy
             ' from the working copy.
-            If Dir(_textureName, vbNormal) <> "" Then
+            ' It is kept when there is no working copy to write back.
+            If Dir(_textureName, vbNormal) <> "" AndAlso Dir(_workFolder & "\melvifen_sb\" & _loadPath, vbNormal) <> "" Then
                 Try
                     Kill(_textureName)
                 Catch

@@ -65,6 +65,12 @@ Public Class JobTests
         Assert.Equal({"saving now...", "melvifen is waiting for you"}, status)
         Assert.Equal(5, commands.Length)
         Assert.Contains("tools\meshconv.exe"" """ & Application.StartupPath & "\melvifen_sb\match.fhlsb"" ""\melvifen_sb\outside.jpg""", commands(0))
+
+        ' Without a working copy to write back, the package stays as it was.
+        File.WriteAllText(package, "changed elsewhere")
+        File.Delete(Path.Combine(WorkFolder, "match.fhlsb"))
+        Answer(AddressOf window.savebutton.PerformClick, Sub(message) message.Close())
+        Assert.Equal("changed elsewhere", File.ReadAllText(package))
         window.Close()
     End Sub
 

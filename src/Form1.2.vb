@@ -163,8 +163,8 @@ Partial Public Class Form1
 
         Try
             ' Skipping this when the source already is the target keeps the Kill below from
-            ' deleting the only copy. The match is an exact string comparison.
-            If externalModel <> (_appFolder & "media\meshes\" & internalmodel) Then
+            ' deleting the only copy. Case is ignored, as in Windows paths.
+            If Not String.Equals(externalModel, _appFolder & "media\meshes\" & internalmodel, StringComparison.OrdinalIgnoreCase) Then
 
                 If Dir$(_appFolder & "media\meshes\" & internalmodel) <> "" Then
                     Try

@@ -134,6 +134,7 @@ Public NotInheritable Class Imgconverter
         Try
         Dim File As System.IO.BinaryReader = New IO.BinaryReader(New IO.FileStream(Filename, IO.FileMode.Open))
                 Dim data As Byte() = File.ReadBytes(File.BaseStream.Length)
+                File.Close()
                 data(0) = &H44
                 data(1) = &H44
                 data(2) = &H53

@@ -136,6 +136,7 @@ Partial Public Class Form1
                 Try
                     FileCopy(_textureName, _workFolder & "\melvifen_sb\" & _loadPath)
                 Catch
+                    Return False
 
                 End Try
                 openscoreboardp1()
@@ -345,9 +346,9 @@ Partial Public Class Form1
             SaveFileDialog1.FileName = fileName
             SaveFileDialog1.InitialDirectory = _desktopPath
             If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                ' Holds the full chosen file path, which later dialogs reuse as their starting
+                ' Holds the chosen file's folder, which later dialogs reuse as their starting
                 ' folder.
-                _desktopPath = SaveFileDialog1.FileName
+                _desktopPath = Path.GetDirectoryName(SaveFileDialog1.FileName)
                 If Dir(SaveFileDialog1.FileName, vbNormal) <> "" Then
                     Try
                         Kill(SaveFileDialog1.FileName)
@@ -374,7 +375,7 @@ Partial Public Class Form1
             OpenFileDialog1.FileName = ddsname
             OpenFileDialog1.InitialDirectory = _desktopPath
             If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                _desktopPath = OpenFileDialog1.FileName
+                _desktopPath = Path.GetDirectoryName(OpenFileDialog1.FileName)
                 If Dir(_workFolder & "\melvifen_sb\" & ddsname, vbNormal) <> "" Then
                     Try
                         Kill(_workFolder & "\melvifen_sb\" & ddsname)
@@ -405,11 +406,11 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub ExportConvertedFile(ByVal fileName As String)
         Try
-            SaveFileDialog1.Filter = "image files (all files)|*."
+            SaveFileDialog1.Filter = "image files (all files)|*.*"
             SaveFileDialog1.FileName = fileName & ".dds"
             SaveFileDialog1.InitialDirectory = _desktopPath
             If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                _desktopPath = SaveFileDialog1.FileName
+                _desktopPath = Path.GetDirectoryName(SaveFileDialog1.FileName)
                 If Dir(SaveFileDialog1.FileName, vbNormal) <> "" Then
                     Try
                         Kill(SaveFileDialog1.FileName)
@@ -431,11 +432,11 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub ImportConvertedFile(ByVal ddsname As String)
         Try
-            OpenFileDialog1.Filter = "image files (all files)|*."
+            OpenFileDialog1.Filter = "image files (all files)|*.*"
             OpenFileDialog1.FileName = ddsname & ".dds"
             OpenFileDialog1.InitialDirectory = _desktopPath
             If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                _desktopPath = OpenFileDialog1.FileName
+                _desktopPath = Path.GetDirectoryName(OpenFileDialog1.FileName)
                 If Dir(_workFolder & "\melvifen_sb\" & ddsname, vbNormal) <> "" Then
                     Try
                         Kill(_workFolder & "\melvifen_sb\" & ddsname)

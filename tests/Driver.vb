@@ -81,8 +81,17 @@ Friend Module Driver
         Return If(IO.File.Exists(shell & ".log"), IO.File.ReadAllLines(shell & ".log"), {})
     End Function
 
+    ''' <summary>
+    ''' Types path into a file dialog and presses Open or Save. Mono's dialog first makes thumbnails
+    ''' of the pictures in its folder on a thread that waits on this one, and a press before they are
+    ''' done deadlocks, so the dialog's messages are run for a moment before.
+    ''' </summary>
     Friend Function ChooseFile(ByVal path As String) As Action(Of Form)
         Return Sub(dialog)
+                   Dim wait As Stopwatch = Stopwatch.StartNew()
+                   Do While wait.ElapsedMilliseconds < 500
+                       Application.DoEvents()
+                   Loop
                    dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
                    dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
                End Sub

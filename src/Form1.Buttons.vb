@@ -118,14 +118,14 @@ Partial Public Class Form1
             ' itself.
             If Directory.Exists(_exportFolderPath & "\melvifen scoreboard") = True Then OpenFileDialog1.InitialDirectory = _exportFolderPath & "\melvifen scoreboard"
             If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                ' _textureName keeps the full source path, which saving writes back to. _loadPath
+                ' _packagePath keeps the full source path, which saving writes back to. _packageFileName
                 ' keeps only the file name, used for the working copy.
-                _textureName = OpenFileDialog1.FileName
-                _loadPath = OpenFileDialog1.SafeFileName
+                _packagePath = OpenFileDialog1.FileName
+                _packageFileName = OpenFileDialog1.SafeFileName
                 ' Clears a working copy left under the same name before copying the new one in.
-                If Dir(_workFolder & "\melvifen_sb\" & _loadPath) <> "" Then
+                If Dir(_workFolder & "\melvifen_sb\" & _packageFileName) <> "" Then
                     Try
-                        Kill(_workFolder & "\melvifen_sb\" & _loadPath)
+                        Kill(_workFolder & "\melvifen_sb\" & _packageFileName)
                     Catch
 
                     End Try
@@ -134,7 +134,7 @@ Partial Public Class Form1
                 ' the loads below.
                 DeleteOldImageFiles()
                 Try
-                    FileCopy(_textureName, _workFolder & "\melvifen_sb\" & _loadPath)
+                    FileCopy(_packagePath, _workFolder & "\melvifen_sb\" & _packageFileName)
                 Catch
                     Return False
 
@@ -162,10 +162,10 @@ Partial Public Class Form1
     ''' same names.
     ''' </summary>
     Private Sub openscoreboardp1()
-        RunToolScript(_workFolder & "\melvifen_sb\" & _loadPath, "\melvifen_sb\outside.jpg", _workFolder & "\melvifen_sb\outside.dds")
-        RunToolScript(_workFolder & "\melvifen_sb\" & _loadPath, "\melvifen_sb\inside.jpg", _workFolder & "\melvifen_sb\inside.dds")
-        RunToolScript(_workFolder & "\melvifen_sb\" & _loadPath, "scoreboard", _workFolder & "\melvifen_sb\scoreboard.xml")
-        RunToolScript(_workingFolder & RegistryStrings.Dec(9022) & _loadPath, RegistryStrings.Dec(9028), _workingFolder & RegistryStrings.Dec(9034))
+        RunToolScript(_workFolder & "\melvifen_sb\" & _packageFileName, "\melvifen_sb\outside.jpg", _workFolder & "\melvifen_sb\outside.dds")
+        RunToolScript(_workFolder & "\melvifen_sb\" & _packageFileName, "\melvifen_sb\inside.jpg", _workFolder & "\melvifen_sb\inside.dds")
+        RunToolScript(_workFolder & "\melvifen_sb\" & _packageFileName, "scoreboard", _workFolder & "\melvifen_sb\scoreboard.xml")
+        RunToolScript(_workFolder & RegistryStrings.Dec(9022) & _packageFileName, RegistryStrings.Dec(9028), _workFolder & RegistryStrings.Dec(9034))
     End Sub
 
     ''' <summary>
@@ -308,21 +308,21 @@ Partial Public Class Form1
             ' The original package is deleted here. It is written again only by the final FileCopy
             ' from the working copy.
             ' It is kept when there is no working copy to write back.
-            If Dir(_textureName, vbNormal) <> "" AndAlso Dir(_workFolder & "\melvifen_sb\" & _loadPath, vbNormal) <> "" Then
+            If Dir(_packagePath, vbNormal) <> "" AndAlso Dir(_workFolder & "\melvifen_sb\" & _packageFileName, vbNormal) <> "" Then
                 Try
-                    Kill(_textureName)
+                    Kill(_packagePath)
                 Catch
                 End Try
             End If
             ' All three calls use the working copy in the work folder, never the original path.
-            CopyAndRunToolScript(_workFolder & "\melvifen_sb\" & _loadPath, _workFolder & "\melvifen_sb\outside.dds", "\melvifen_sb\outside.jpg")
-            CopyAndRunToolScript(_workFolder & "\melvifen_sb\" & _loadPath, _workFolder & "\melvifen_sb\inside.dds", "\melvifen_sb\inside.jpg")
-            CopyAndRunToolScript(_workFolder & "\melvifen_sb\" & _loadPath, _workFolder & "\melvifen_sb\scoreboard.xml", "scoreboard")
+            CopyAndRunToolScript(_workFolder & "\melvifen_sb\" & _packageFileName, _workFolder & "\melvifen_sb\outside.dds", "\melvifen_sb\outside.jpg")
+            CopyAndRunToolScript(_workFolder & "\melvifen_sb\" & _packageFileName, _workFolder & "\melvifen_sb\inside.dds", "\melvifen_sb\inside.jpg")
+            CopyAndRunToolScript(_workFolder & "\melvifen_sb\" & _packageFileName, _workFolder & "\melvifen_sb\scoreboard.xml", "scoreboard")
             SaveLayoutToFile()
             Try
                 ' This copy happens only after the layout has been saved, so the copied package
                 ' includes it.
-                FileCopy(_workFolder & "\melvifen_sb\" & _loadPath, _textureName)
+                FileCopy(_workFolder & "\melvifen_sb\" & _packageFileName, _packagePath)
             Catch
             End Try
             Timer1.Enabled = True
@@ -344,11 +344,11 @@ Partial Public Class Form1
         Try
             SaveFileDialog1.Filter = "image files (inside.png, outside.png and clock.png)|inside.png;outside.png;clock.png"
             SaveFileDialog1.FileName = fileName
-            SaveFileDialog1.InitialDirectory = _desktopPath
+            SaveFileDialog1.InitialDirectory = _imageFolder
             If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 ' Holds the chosen file's folder, which later dialogs reuse as their starting
                 ' folder.
-                _desktopPath = Path.GetDirectoryName(SaveFileDialog1.FileName)
+                _imageFolder = Path.GetDirectoryName(SaveFileDialog1.FileName)
                 If Dir(SaveFileDialog1.FileName, vbNormal) <> "" Then
                     Try
                         Kill(SaveFileDialog1.FileName)
@@ -373,9 +373,9 @@ Partial Public Class Form1
         Try
             OpenFileDialog1.Filter = "image files (inside.png, outside.png and clock.png)|inside.png;outside.png;clock.png"
             OpenFileDialog1.FileName = ddsname
-            OpenFileDialog1.InitialDirectory = _desktopPath
+            OpenFileDialog1.InitialDirectory = _imageFolder
             If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                _desktopPath = Path.GetDirectoryName(OpenFileDialog1.FileName)
+                _imageFolder = Path.GetDirectoryName(OpenFileDialog1.FileName)
                 If Dir(_workFolder & "\melvifen_sb\" & ddsname, vbNormal) <> "" Then
                     Try
                         Kill(_workFolder & "\melvifen_sb\" & ddsname)
@@ -408,9 +408,9 @@ Partial Public Class Form1
         Try
             SaveFileDialog1.Filter = "image files (all files)|*.*"
             SaveFileDialog1.FileName = fileName & ".dds"
-            SaveFileDialog1.InitialDirectory = _desktopPath
+            SaveFileDialog1.InitialDirectory = _imageFolder
             If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                _desktopPath = Path.GetDirectoryName(SaveFileDialog1.FileName)
+                _imageFolder = Path.GetDirectoryName(SaveFileDialog1.FileName)
                 If Dir(SaveFileDialog1.FileName, vbNormal) <> "" Then
                     Try
                         Kill(SaveFileDialog1.FileName)
@@ -434,9 +434,9 @@ Partial Public Class Form1
         Try
             OpenFileDialog1.Filter = "image files (all files)|*.*"
             OpenFileDialog1.FileName = ddsname & ".dds"
-            OpenFileDialog1.InitialDirectory = _desktopPath
+            OpenFileDialog1.InitialDirectory = _imageFolder
             If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                _desktopPath = Path.GetDirectoryName(OpenFileDialog1.FileName)
+                _imageFolder = Path.GetDirectoryName(OpenFileDialog1.FileName)
                 If Dir(_workFolder & "\melvifen_sb\" & ddsname, vbNormal) <> "" Then
                     Try
                         Kill(_workFolder & "\melvifen_sb\" & ddsname)

@@ -46,7 +46,7 @@ Partial Public Class Form1
             positionsgr3y.Value = 700
             Dim reader As System.IO.BinaryReader
             Dim bin_data As Byte()
-            Dim clientFilename As String = _workingFolder & RegistryStrings.Dec(8954)
+            Dim clientFilename As String = _workFolder & RegistryStrings.Dec(8954)
             Dim ss As System.IO.FileStream = New System.IO.FileStream(clientFilename, System.IO.FileMode.Open)
             reader = New System.IO.BinaryReader(ss)
             bin_data = reader.ReadBytes(ss.Length)
@@ -194,11 +194,11 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub SaveLayoutToFile()
         Try
-            RunToolScript(_workingFolder & RegistryStrings.Dec(9022) & _loadPath, RegistryStrings.Dec(9028), _workingFolder & RegistryStrings.Dec(9034))
+            RunToolScript(_workFolder & RegistryStrings.Dec(9022) & _packageFileName, RegistryStrings.Dec(9028), _workFolder & RegistryStrings.Dec(9034))
             Try
                 Dim reader As System.IO.BinaryReader
                 Dim bin_data As Byte()
-                Dim clientFilename As String = _workingFolder & RegistryStrings.Dec(9042)
+                Dim clientFilename As String = _workFolder & RegistryStrings.Dec(9042)
                 Dim ss As System.IO.FileStream = New System.IO.FileStream(clientFilename, System.IO.FileMode.Open)
                 reader = New System.IO.BinaryReader(ss)
                 bin_data = reader.ReadBytes(ss.Length)
@@ -263,7 +263,7 @@ Partial Public Class Form1
                 ' The error is shown, but CopyAndRunToolScript below still runs.
                 MsgBox(ex.ToString)
             End Try
-            CopyAndRunToolScript(_workingFolder & RegistryStrings.Dec(9068) & _loadPath, _workingFolder & RegistryStrings.Dec(9074), RegistryStrings.Dec(9082))
+            CopyAndRunToolScript(_workFolder & RegistryStrings.Dec(9068) & _packageFileName, _workFolder & RegistryStrings.Dec(9074), RegistryStrings.Dec(9082))
         Catch
         End Try
     End Sub
@@ -278,7 +278,7 @@ Partial Public Class Form1
             SaveFileDialog1.InitialDirectory = _exportFolderPath & RegistryStrings.Dec(9232)
             If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
                 ' Any existing file is deleted and an empty one is created under the chosen name.
-                ' Only the bare file name is kept in _loadPath for the working copy.
+                ' Only the bare file name is kept in _packageFileName for the working copy.
                 If Dir(SaveFileDialog1.FileName) <> "" Then
                     Try
                         Kill(SaveFileDialog1.FileName)
@@ -286,23 +286,23 @@ Partial Public Class Form1
                 End If
                 Dim writer As System.IO.FileStream = New System.IO.FileStream(SaveFileDialog1.FileName, System.IO.FileMode.Create)
                 writer.Close()
-                _loadPath = System.IO.Path.GetFileName(SaveFileDialog1.FileName)
-                _textureName = SaveFileDialog1.FileName
-                If Dir(_workingFolder & RegistryStrings.Dec(9270) & _loadPath) <> "" Then
+                _packageFileName = System.IO.Path.GetFileName(SaveFileDialog1.FileName)
+                _packagePath = SaveFileDialog1.FileName
+                If Dir(_workFolder & RegistryStrings.Dec(9270) & _packageFileName) <> "" Then
                     Try
-                        Kill(_workingFolder & RegistryStrings.Dec(9276) & _loadPath)
+                        Kill(_workFolder & RegistryStrings.Dec(9276) & _packageFileName)
                     Catch : End Try
                 End If
                 Try
-                    If Dir(_workingFolder & RegistryStrings.Dec(9282)) <> "" Then
+                    If Dir(_workFolder & RegistryStrings.Dec(9282)) <> "" Then
                         Try
-                            Kill(_workingFolder & RegistryStrings.Dec(9324))
+                            Kill(_workFolder & RegistryStrings.Dec(9324))
                         Catch : End Try
                     End If
-                    ExtractResource(_workingFolder & RegistryStrings.Dec(9366), RegistryStrings.Dec(9372))
+                    ExtractResource(_workFolder & RegistryStrings.Dec(9366), RegistryStrings.Dec(9372))
                     Try
                         ' A failed copy is ignored, and the steps after it still run.
-                        System.IO.File.Copy(_workingFolder & RegistryStrings.Dec(9412), _workingFolder & RegistryStrings.Dec(9454) & _loadPath)
+                        System.IO.File.Copy(_workFolder & RegistryStrings.Dec(9412), _workFolder & RegistryStrings.Dec(9454) & _packageFileName)
                     Catch : End Try
                     ' These steps run in this order: old images are cleared, module files are
                     ' extracted, previews are loaded, and the layout is read last.
@@ -338,23 +338,23 @@ Partial Public Class Form1
     Private Sub DeleteTempFiles()
         Try
             ' All deletions share one Try, so the first missing or locked file skips the rest.
-            Kill(_workingFolder & RegistryStrings.Dec(9460))
-            Kill(_workingFolder & RegistryStrings.Dec(9488))
-            Kill(_workingFolder & RegistryStrings.Dec(9516))
-            Kill(_workingFolder & RegistryStrings.Dec(9544))
-            Kill(_workingFolder & RegistryStrings.Dec(9572))
+            Kill(_workFolder & RegistryStrings.Dec(9460))
+            Kill(_workFolder & RegistryStrings.Dec(9488))
+            Kill(_workFolder & RegistryStrings.Dec(9516))
+            Kill(_workFolder & RegistryStrings.Dec(9544))
+            Kill(_workFolder & RegistryStrings.Dec(9572))
         Catch
         End Try
     End Sub
     Private Sub ClearWorkingDirectory()
         Try
-            Dim objDir As New System.IO.DirectoryInfo(_workingFolder & RegistryStrings.Dec(9600))
+            Dim objDir As New System.IO.DirectoryInfo(_workFolder & RegistryStrings.Dec(9600))
             For Each file As System.IO.FileInfo In objDir.GetFiles
                 If file.Name <> RegistryStrings.Dec(9606) Then
                     Try
                         ' Each file has its own Try, so one locked file does not stop the others.
                         ' The file with the excluded name is kept.
-                        Kill(_workingFolder & RegistryStrings.Dec(9630) & file.Name)
+                        Kill(_workFolder & RegistryStrings.Dec(9630) & file.Name)
                     Catch
                     End Try
                 End If

@@ -255,22 +255,22 @@ Partial Public Class Form1
             ' Minimum or Maximum throws, and the fields after it stay unchanged.
             Me.positionsgr1x.Value = Math.Round(Me.imgelement18.Location.X / _scaleFactor) - _marker1XOffset
             Me.positionsgr1y.Value = Math.Round(Me.imgelement18.Location.Y / _scaleFactor) - _marker1YOffset
-            Me.positionsgr2x.Value = Math.Round(Me.imgelement2.Location.X / _scaleFactor) - _goalOffset
-            Me.positionsgr2y.Value = Math.Round(Me.imgelement2.Location.Y / _scaleFactor) - _goalSpacing
+            Me.positionsgr2x.Value = Math.Round(Me.imgelement2.Location.X / _scaleFactor) - _marker2XOffset
+            Me.positionsgr2y.Value = Math.Round(Me.imgelement2.Location.Y / _scaleFactor) - _marker2YOffset
             Me.positionsgr3x.Value = Math.Round(Me.imgelement25.Location.X / _scaleFactor) - _marker3XOffset
             Me.positionsgr3y.Value = Math.Round(Me.imgelement25.Location.Y / _scaleFactor) - _marker3YOffset
 
-            Me.posteam1x.Value = Math.Round(Me.team1panel.Location.X / _scaleFactor) - _goalDefaultX
-            Me.posteam1y.Value = Math.Round(Me.team1panel.Location.Y / _scaleFactor) - _goalDefaultY
-            Me.posteam2x.Value = Math.Round(Me.team2panel.Location.X / _scaleFactor) - _goal2DefaultX
-            Me.posteam2y.Value = Math.Round(Me.team2panel.Location.Y / _scaleFactor) - _goal2DefaultY
+            Me.posteam1x.Value = Math.Round(Me.team1panel.Location.X / _scaleFactor) - _team1XOffset
+            Me.posteam1y.Value = Math.Round(Me.team1panel.Location.Y / _scaleFactor) - _team1YOffset
+            Me.posteam2x.Value = Math.Round(Me.team2panel.Location.X / _scaleFactor) - _team2XOffset
+            Me.posteam2y.Value = Math.Round(Me.team2panel.Location.Y / _scaleFactor) - _team2YOffset
 
             Me.goal1x.Value = Math.Round(Me.goal1panel.Location.X / _scaleFactor) - _goal1XOffset
             Me.goal1y.Value = Math.Round(Me.goal1panel.Location.Y / _scaleFactor) - _goal1YOffset
             Me.goal2x.Value = Math.Round(Me.goal2panel.Location.X / _scaleFactor) - _goal2XOffset
             Me.goal2y.Value = Math.Round(Me.goal2panel.Location.Y / _scaleFactor) - _goal2YOffset
-            Me.timerx.Value = Math.Round(Me.timerpanel.Location.X / _scaleFactor) - _posDefaultX
-            Me.timery.Value = Math.Round(Me.timerpanel.Location.Y / _scaleFactor) - _posDefaultY
+            Me.timerx.Value = Math.Round(Me.timerpanel.Location.X / _scaleFactor) - _timerXOffset
+            Me.timery.Value = Math.Round(Me.timerpanel.Location.Y / _scaleFactor) - _timerYOffset
         Catch
         End Try
         _isUpdatingPositionInputs = False
@@ -285,13 +285,13 @@ Partial Public Class Form1
     Private Sub ApplyPositionInputsToLayout()
         Try
             Me.imgelement18.Location = New Point(Math.Round(Convert.ToSingle(Me.positionsgr1x.Value + Me._marker1XOffset) * _scaleFactor), Math.Round(Convert.ToSingle(Me.positionsgr1y.Value + Me._marker1YOffset) * _scaleFactor))
-            Me.imgelement2.Location = New Point(Math.Round(Convert.ToSingle(Me.positionsgr2x.Value + Me._goalOffset) * _scaleFactor), Math.Round(Convert.ToSingle(Me.positionsgr2y.Value + Me._goalSpacing) * _scaleFactor))
+            Me.imgelement2.Location = New Point(Math.Round(Convert.ToSingle(Me.positionsgr2x.Value + Me._marker2XOffset) * _scaleFactor), Math.Round(Convert.ToSingle(Me.positionsgr2y.Value + Me._marker2YOffset) * _scaleFactor))
             Me.imgelement25.Location = New Point(Math.Round(Convert.ToSingle(Me.positionsgr3x.Value + Me._marker3XOffset) * _scaleFactor), Math.Round(Convert.ToSingle(Me.positionsgr3y.Value + Me._marker3YOffset) * _scaleFactor))
-            Me.team1panel.Location = New Point(Math.Round(Convert.ToSingle(Me.posteam1x.Value + Me._goalDefaultX) * _scaleFactor), Math.Round(Convert.ToSingle(Me.posteam1y.Value + Me._goalDefaultY) * _scaleFactor))
-            Me.team2panel.Location = New Point(Math.Round(Convert.ToSingle(Me.posteam2x.Value + Me._goal2DefaultX) * _scaleFactor), Math.Round(Convert.ToSingle(Me.posteam2y.Value + Me._goal2DefaultY) * _scaleFactor))
+            Me.team1panel.Location = New Point(Math.Round(Convert.ToSingle(Me.posteam1x.Value + Me._team1XOffset) * _scaleFactor), Math.Round(Convert.ToSingle(Me.posteam1y.Value + Me._team1YOffset) * _scaleFactor))
+            Me.team2panel.Location = New Point(Math.Round(Convert.ToSingle(Me.posteam2x.Value + Me._team2XOffset) * _scaleFactor), Math.Round(Convert.ToSingle(Me.posteam2y.Value + Me._team2YOffset) * _scaleFactor))
             Me.goal1panel.Location = New Point(Math.Round(Convert.ToSingle(Me.goal1x.Value + Me._goal1XOffset) * _scaleFactor), Math.Round(Convert.ToSingle(Me.goal1y.Value + Me._goal1YOffset) * _scaleFactor))
             Me.goal2panel.Location = New Point(Math.Round(Convert.ToSingle(Me.goal2x.Value + Me._goal2XOffset) * _scaleFactor), Math.Round(Convert.ToSingle(Me.goal2y.Value + Me._goal2YOffset) * _scaleFactor))
-            Me.timerpanel.Location = New Point(Math.Round(Convert.ToSingle(Me.timerx.Value + Me._posDefaultX) * _scaleFactor), Math.Round(Convert.ToSingle(Me.timery.Value + Me._posDefaultY) * _scaleFactor))
+            Me.timerpanel.Location = New Point(Math.Round(Convert.ToSingle(Me.timerx.Value + Me._timerXOffset) * _scaleFactor), Math.Round(Convert.ToSingle(Me.timery.Value + Me._timerYOffset) * _scaleFactor))
 
             ' Font sizes are scaled and truncated to whole points. A size that rounds to 0 makes
             ' the Font constructor throw, and the remaining fonts keep their old size.

@@ -57,28 +57,27 @@ Partial Public Class Form1
     End Sub
 
     'Programm Variables
-    Public registtrypfad As String = My.Resources.strings.pfad_register
+    Public registrypfad As String = My.Resources.strings.pfad_register
     Dim _importFolderPath As String = ""
     Dim _exportFolderPath As String = ""
     Dim _pngFilePath As String = ""
     Dim _ddsFilePath As String = ""
     Dim _presentationPath As String = ""
     Dim _savePath As String = ""
-    Dim _loadPath As String = ""
+    Dim _packageFileName As String = ""
     Dim _isAutoRefreshEnabled As Boolean = False
     Dim _isUpdatingPositionInputs As Boolean = False
     ''' <summary>
     ''' Holds (0, 0) until it is assigned.
     ''' </summary>
     Dim _lastMousePosition As Point
-    Dim _textureName As String = ""
+    Dim _packagePath As String = ""
     ''' <summary>
     ''' The desktop location is read once, at construction, so a change to that folder while the
     ''' program runs is not picked up.
     ''' </summary>
-    Dim _desktopPath As String = My.Computer.FileSystem.SpecialDirectories.Desktop
+    Dim _imageFolder As String = My.Computer.FileSystem.SpecialDirectories.Desktop
     Dim _workFolder As String = Application.StartupPath
-    Dim _workingFolder As String = Application.StartupPath
     Dim _scalePercent As Integer = 50
     ''' <summary>
     ''' Evaluated once, when the form is created, so later changes to _scalePercent leave this at
@@ -89,21 +88,21 @@ Partial Public Class Form1
     Dim _marker3YOffset As Integer = 35
     Dim _marker1XOffset As Integer = 205
     Dim _marker1YOffset As Integer = 0
-    Dim _goalOffset As Integer = 320
-    Dim _goalSpacing As Integer = 30
-    Dim _goalDefaultX As Integer = -14
-    Dim _goalDefaultY As Integer = 33
+    Dim _marker2XOffset As Integer = 320
+    Dim _marker2YOffset As Integer = 30
+    Dim _team1XOffset As Integer = -14
+    Dim _team1YOffset As Integer = 33
     ''' <summary>
-    ''' Goal 2 keeps its own copy of these defaults, so changing _goalDefaultX or _goalDefaultY does
-    ''' not move goal 2.
+    ''' Team 2 keeps its own copy of these offsets, so changing _team1XOffset or _team1YOffset does
+    ''' not move team 2.
     ''' </summary>
-    Dim _goal2DefaultX As Integer = -14
-    Dim _goal2DefaultY As Integer = 33
+    Dim _team2XOffset As Integer = -14
+    Dim _team2YOffset As Integer = 33
     Dim _goal1XOffset As Integer = 0
     Dim _goal1YOffset As Integer = 33
     Dim _goal2XOffset As Integer = 0
     Dim _goal2YOffset As Integer = 33
-    Dim _posDefaultX As Integer = 0
-    Dim _posDefaultY As Integer = 77
+    Dim _timerXOffset As Integer = 0
+    Dim _timerYOffset As Integer = 77
 
 End Class

@@ -49,7 +49,7 @@ Partial Public Class Form1
     ''' Each tick puts back the idle text, so any other status message lasts only until the next
     ''' tick. Saving turns the timer off for that reason.
     ''' </summary>
-    Private Sub ShowStatusMessage(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+    Private Sub ShowIdleStatus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Try
             statuslabel.Text = "melvifen is waiting for you"
             statuslabel.Refresh()
@@ -59,7 +59,7 @@ Partial Public Class Form1
 
 #Region " other "
 
-    Private Sub OpenWebsite(ByVal sender As Object, ByVal e As System.EventArgs) Handles helpbutton.Click
+    Private Sub OpenHelpWiki(ByVal sender As Object, ByVal e As System.EventArgs) Handles helpbutton.Click
         Try
             ' If no program can open the page, the error is swallowed with no message.
             System.Diagnostics.Process.Start("https://tool-docs.example/wiki")
@@ -68,7 +68,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub ShowAboutMessage(ByVal sender As Object, ByVal e As System.EventArgs) Handles creditsbutton.Click
+    Private Sub ShowCreditsMessage(ByVal sender As Object, ByVal e As System.EventArgs) Handles creditsbutton.Click
         Try
             MsgBox("that button has no function, because no one is a credit to make this tool (except me)", MsgBoxStyle.OkOnly)
         Catch
@@ -80,7 +80,7 @@ Partial Public Class Form1
 
 #Region " MELVIFEN Editing Button "
 
-    Private Sub OpenHelpPage(ByVal sender As Object, ByVal e As System.EventArgs) Handles myfhleditingbutton.Click
+    Private Sub OpenEditingTutorials(ByVal sender As Object, ByVal e As System.EventArgs) Handles myfhleditingbutton.Click
         Try
             System.Diagnostics.Process.Start("https://tool-docs.example/tutorials")
         Catch
@@ -96,9 +96,9 @@ Partial Public Class Form1
     ''' The show options are switched on only when a package was actually opened. Nothing changes on
     ''' cancel.
     ''' </summary>
-    Private Sub ImportImageOnClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles openbutton.Click
+    Private Sub OpenPackageOnClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles openbutton.Click
         Try
-            If ImportImageFile() = True Then
+            If OpenPackageFile() = True Then
                 Call SetAllShowOptions(True)
             End If
         Catch
@@ -109,7 +109,7 @@ Partial Public Class Form1
     ''' Returns False on cancel or on any exception, and True once the package has been copied in
     ''' and loaded.
     ''' </summary>
-    Private Function ImportImageFile() As Boolean
+    Private Function OpenPackageFile() As Boolean
         Try
             OpenFileDialog1.Filter = "fhlsb scoreboard (.fhlsb)|*.fhlsb"
             OpenFileDialog1.FileName = ""
@@ -139,8 +139,8 @@ Partial Public Class Form1
                     Return False
 
                 End Try
-                openscoreboardp1()
-                openscoreboardp2()
+                ExtractModuleFiles()
+                LoadPreviewImages()
                 LoadLayoutFromFile()
                 ' Runs after the layout is loaded, so this element ends up above the others.
                 imgelement25.BringToFront()
@@ -161,7 +161,7 @@ Partial Public Class Form1
     ''' Takes out of the working copy of the package the files that saving puts into it, under the
     ''' same names.
     ''' </summary>
-    Private Sub openscoreboardp1()
+    Private Sub ExtractModuleFiles()
         RunToolScript(_workFolder & "\melvifen_sb\" & _packageFileName, "\melvifen_sb\outside.jpg", _workFolder & "\melvifen_sb\outside.dds")
         RunToolScript(_workFolder & "\melvifen_sb\" & _packageFileName, "\melvifen_sb\inside.jpg", _workFolder & "\melvifen_sb\inside.dds")
         RunToolScript(_workFolder & "\melvifen_sb\" & _packageFileName, "scoreboard", _workFolder & "\melvifen_sb\scoreboard.xml")
@@ -172,7 +172,7 @@ Partial Public Class Form1
     ''' Shows in each element the texture that its import buttons write into the work folder. A
     ''' missing or unreadable file leaves the element as it was.
     ''' </summary>
-    Private Sub openscoreboardp2()
+    Private Sub LoadPreviewImages()
         ShowTexture(imgelement18, "outside")
         ShowTexture(imgelement2, RegistryStrings.Dec(8882))
         ShowTexture(imgelement25, RegistryStrings.Dec(8894))
@@ -300,7 +300,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' The timer is stopped first so "saving now..." stays visible until the save finishes.
     ''' </summary>
-    Private Sub RestoreImagesFromBackup(ByVal sender As Object, ByVal e As System.EventArgs) Handles savebutton.Click
+    Private Sub SavePackage(ByVal sender As Object, ByVal e As System.EventArgs) Handles savebutton.Click
         Try
             Timer1.Enabled = False
             statuslabel.Text = "saving now..."
@@ -340,7 +340,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' The work-folder file is the bare name without an extension, for example "outside".
     ''' </summary>
-    Private Sub SaveFileAs(ByVal fileName As String)
+    Private Sub ExportFile(ByVal fileName As String)
         Try
             SaveFileDialog1.Filter = "image files (inside.png, outside.png and clock.png)|inside.png;outside.png;clock.png"
             SaveFileDialog1.FileName = fileName
@@ -393,13 +393,13 @@ Partial Public Class Form1
         ' The reload runs even after cancel or a failed copy, so the display always matches what
         ' is in the work folder.
         Try
-            openscoreboardp2()
+            LoadPreviewImages()
         Catch
         End Try
     End Sub
 
-    Private Sub ExportTextureClick(ByVal e As Object, ByVal o As System.EventArgs) Handles exportddsbutton1.Click
-        SaveFileAs("outside")
+    Private Sub ExportTexture1Click(ByVal e As Object, ByVal o As System.EventArgs) Handles exportddsbutton1.Click
+        ExportFile("outside")
     End Sub
     ''' <summary>
     ''' Only the suggested name gets ".dds". The source in the work folder keeps its bare name.
@@ -423,7 +423,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub ImportTextureClick(ByVal e As Object, ByVal o As System.EventArgs) Handles importddsbutton1.Click
+    Private Sub ImportTexture1Click(ByVal e As Object, ByVal o As System.EventArgs) Handles importddsbutton1.Click
         ImportFile("outside")
     End Sub
     ''' <summary>
@@ -449,7 +449,7 @@ Partial Public Class Form1
 
         End Try
         Try
-            openscoreboardp2()
+            LoadPreviewImages()
         Catch
         End Try
     End Sub

@@ -3,34 +3,34 @@ Imports ResourceStrings
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnPresetOneClicked(sender As System.Object, e As System.EventArgs) Handles importddsbutton2.Click
+    Private Sub ImportTexture2Click(sender As System.Object, e As System.EventArgs) Handles importddsbutton2.Click
         ImportFile(RegistryStrings.Dec(8882))
     End Sub
-    Private Sub OnPresetTwoClicked(sender As System.Object, e As System.EventArgs) Handles exportddsbutton2.Click
-        SaveFileAs(RegistryStrings.Dec(8888))
+    Private Sub ExportTexture2Click(sender As System.Object, e As System.EventArgs) Handles exportddsbutton2.Click
+        ExportFile(RegistryStrings.Dec(8888))
     End Sub
-    Private Sub OnPresetThreeClicked(sender As System.Object, e As System.EventArgs) Handles importddsbutton3.Click
+    Private Sub ImportTexture3Click(sender As System.Object, e As System.EventArgs) Handles importddsbutton3.Click
         ImportFile(RegistryStrings.Dec(8894))
     End Sub
-    Private Sub OnPresetFourClicked(sender As System.Object, e As System.EventArgs) Handles exportddsbutton3.Click
-        SaveFileAs(RegistryStrings.Dec(8902))
+    Private Sub ExportTexture3Click(sender As System.Object, e As System.EventArgs) Handles exportddsbutton3.Click
+        ExportFile(RegistryStrings.Dec(8902))
     End Sub
-    Private Sub OnPresetFiveClicked(sender As System.Object, e As System.EventArgs) Handles importpngbutton1.Click
+    Private Sub ImportConvertedTexture1Click(sender As System.Object, e As System.EventArgs) Handles importpngbutton1.Click
         ImportConvertedFile(RegistryStrings.Dec(8910))
     End Sub
-    Private Sub OnPresetSixClicked(sender As System.Object, e As System.EventArgs) Handles exportpngbutton1.Click
+    Private Sub ExportConvertedTexture1Click(sender As System.Object, e As System.EventArgs) Handles exportpngbutton1.Click
         ExportConvertedFile(RegistryStrings.Dec(8918))
     End Sub
-    Private Sub OnPresetSevenClicked(sender As System.Object, e As System.EventArgs) Handles importpngbutton2.Click
+    Private Sub ImportConvertedTexture2Click(sender As System.Object, e As System.EventArgs) Handles importpngbutton2.Click
         ImportConvertedFile(RegistryStrings.Dec(8926))
     End Sub
-    Private Sub OnPresetEightClicked(sender As System.Object, e As System.EventArgs) Handles exportpngbutton2.Click
+    Private Sub ExportConvertedTexture2Click(sender As System.Object, e As System.EventArgs) Handles exportpngbutton2.Click
         ExportConvertedFile(RegistryStrings.Dec(8932))
     End Sub
-    Private Sub OnPresetNineClicked(sender As System.Object, e As System.EventArgs) Handles importpngbutton3.Click
+    Private Sub ImportConvertedTexture3Click(sender As System.Object, e As System.EventArgs) Handles importpngbutton3.Click
         ImportConvertedFile(RegistryStrings.Dec(8938))
     End Sub
-    Private Sub OnPresetTenClicked(sender As System.Object, e As System.EventArgs) Handles exportpngbutton3.Click
+    Private Sub ExportConvertedTexture3Click(sender As System.Object, e As System.EventArgs) Handles exportpngbutton3.Click
         ExportConvertedFile(RegistryStrings.Dec(8946))
     End Sub
     Private Sub LoadLayoutFromFile()
@@ -267,7 +267,7 @@ Partial Public Class Form1
         Catch
         End Try
     End Sub
-    Private Sub OnSaveAsClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles newbutton.Click
+    Private Sub NewPackageOnClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles newbutton.Click
         Try
             SaveFileDialog1.Filter = RegistryStrings.Dec(9088)
             SaveFileDialog1.FileName = RegistryStrings.Dec(9120)
@@ -307,8 +307,8 @@ Partial Public Class Form1
                     ' These steps run in this order: old images are cleared, module files are
                     ' extracted, previews are loaded, and the layout is read last.
                     DeleteOldImageFiles()
-                    openscoreboardp1()
-                    openscoreboardp2()
+                    ExtractModuleFiles()
+                    LoadPreviewImages()
                     LoadLayoutFromFile()
                     imgelement25.BringToFront()
                 Catch

@@ -219,13 +219,13 @@ Partial Public Class Form1
     ''' <summary>
     ''' sender is typed Object, so BringToFront is late-bound.
     ''' </summary>
-    Private Sub ForwardLateCallToSender(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgelement2.Click, imgelement25.Click, imgelement18.Click
+    Private Sub BringClickedElementToFront(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgelement2.Click, imgelement25.Click, imgelement18.Click
         sender.BringToFront()
     End Sub
     ''' <summary>
     ''' Fires on every mouse move. Dragging happens only while the left button is held.
     ''' </summary>
-    Private Sub HandleScreenMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles imgelement2.MouseMove, imgelement25.MouseMove, goal2panel.MouseMove, goal1panel.MouseMove, team2panel.MouseMove, team1panel.MouseMove, timerpanel.MouseMove, imgelement18.MouseMove
+    Private Sub DragElement(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles imgelement2.MouseMove, imgelement25.MouseMove, goal2panel.MouseMove, goal1panel.MouseMove, team2panel.MouseMove, team1panel.MouseMove, timerpanel.MouseMove, imgelement18.MouseMove
         Try
             If e.Button = Windows.Forms.MouseButtons.Left Then
                 sender.BringToFront()

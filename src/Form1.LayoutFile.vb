@@ -46,10 +46,10 @@ Partial Public Class Form1
             positionsgr3y.Value = 700
             Dim reader As System.IO.BinaryReader
             Dim bin_data As Byte()
-            Dim clientFilename As String = _workFolder & RegistryStrings.Dec(8954)
-            Dim ss As System.IO.FileStream = New System.IO.FileStream(clientFilename, System.IO.FileMode.Open)
-            reader = New System.IO.BinaryReader(ss)
-            bin_data = reader.ReadBytes(ss.Length)
+            Dim layoutFile As String = _workFolder & RegistryStrings.Dec(8954)
+            Dim layoutStream As System.IO.FileStream = New System.IO.FileStream(layoutFile, System.IO.FileMode.Open)
+            reader = New System.IO.BinaryReader(layoutStream)
+            bin_data = reader.ReadBytes(layoutStream.Length)
             reader.Close()
 
             ' Each element stores x as a 4-byte float at N and y at N+4. SaveLayoutToFile must use
@@ -198,10 +198,10 @@ Partial Public Class Form1
             Try
                 Dim reader As System.IO.BinaryReader
                 Dim bin_data As Byte()
-                Dim clientFilename As String = _workFolder & RegistryStrings.Dec(9042)
-                Dim ss As System.IO.FileStream = New System.IO.FileStream(clientFilename, System.IO.FileMode.Open)
-                reader = New System.IO.BinaryReader(ss)
-                bin_data = reader.ReadBytes(ss.Length)
+                Dim layoutFile As String = _workFolder & RegistryStrings.Dec(9042)
+                Dim layoutStream As System.IO.FileStream = New System.IO.FileStream(layoutFile, System.IO.FileMode.Open)
+                reader = New System.IO.BinaryReader(layoutStream)
+                bin_data = reader.ReadBytes(layoutStream.Length)
 
                 bin_data = WriteHexRangeToBytes(bin_data, 2028, 2031, FloatToHex(positionsgr1x.Value))
                 bin_data = WriteHexRangeToBytes(bin_data, 2032, 2035, FloatToHex(positionsgr1y.Value))
@@ -256,7 +256,7 @@ Partial Public Class Form1
                 Dim writer As System.IO.BinaryWriter
                 ' OpenOrCreate does not truncate. This is fine only because bin_data keeps the
                 ' length it was read with.
-                writer = New System.IO.BinaryWriter(New System.IO.FileStream(clientFilename, System.IO.FileMode.OpenOrCreate))
+                writer = New System.IO.BinaryWriter(New System.IO.FileStream(layoutFile, System.IO.FileMode.OpenOrCreate))
                 writer.Write(bin_data)
                 writer.Close()
             Catch ex As Exception

@@ -17,29 +17,29 @@ Partial Public Class Form1
         ' The buffer holds 1025 bytes, but each read asks for at most 1024.
         Dim chunk() As Byte = New Byte(1024) {}
         Dim stream As BinaryReader
-        Dim file1 As FileStream
+        Dim localFile As FileStream
         Dim currentRow As Integer = 1
         Dim currentColumn As Integer = 0
-        Dim lastmOdifiedDate As String
-        Dim WebR As HttpWebRequest = WebRequest.Create(link)
+        Dim lastModifiedDate As String
+        Dim request As HttpWebRequest = WebRequest.Create(link)
         ' The response is opened before the date check and is closed at the end even when no
         ' download is needed.
-        Dim lastmOdifiedDateTime As HttpWebResponse = WebR.GetResponse()
+        Dim response As HttpWebResponse = request.GetResponse()
 
         Dim PathExists As Boolean = System.IO.Directory.Exists(path)
         If PathExists = False Then
             MkDir(path)
         End If
 
-        lastmOdifiedDate = lastmOdifiedDateTime.LastModified
+        lastModifiedDate = response.LastModified
 
         ' Because Or does not short-circuit, GetCreationTime also runs for a missing file; the
         ' Exists test decides that case.
-        If (System.IO.File.GetCreationTime(path & "\" & filename)) <> lastmOdifiedDate _
+        If (System.IO.File.GetCreationTime(path & "\" & filename)) <> lastModifiedDate _
         Or Not System.IO.File.Exists(path & "\" & filename) Then
-            file1 = New FileStream(path & "\" & filename, FileMode.Create)
-            stream = New BinaryReader(lastmOdifiedDateTime.GetResponseStream)
-            Dim writeStream As New BinaryWriter(file1)
+            localFile = New FileStream(path & "\" & filename, FileMode.Create)
+            stream = New BinaryReader(response.GetResponseStream)
+            Dim writer As New BinaryWriter(localFile)
             Do
                 currentRow += 1
                 If currentColumn > 131 Then
@@ -52,17 +52,17 @@ Partial Public Class Form1
                 ' Read returns 0 only at the end of the stream. Writing 0 bytes on that last pass
                 ' changes nothing.
                 bytesProcessed = stream.Read(chunk, 0, 1024)
-                writeStream.Write(chunk, 0, bytesProcessed)
+                writer.Write(chunk, 0, bytesProcessed)
             Loop While bytesProcessed <> 0
-            writeStream.Close()
+            writer.Close()
             stream.Close()
-            file1.Close()
+            localFile.Close()
 
             ' The file is stamped with the server date so the next call sees it as current and
             ' skips the download.
-            File.SetCreationTime(path & "\" & filename, lastmOdifiedDate)
+            File.SetCreationTime(path & "\" & filename, lastModifiedDate)
         End If
-        lastmOdifiedDateTime.Close()
+        response.Close()
 
     End Sub
 
@@ -70,23 +70,23 @@ Partial Public Class Form1
     ''' Errors are swallowed, so callers cannot tell whether the PNG was written. If the delete
     ''' succeeded and the conversion failed, no file is left.
     ''' </summary>
-    Private Sub SaveImageAsPng(ByVal txt As String, ByVal destin As String)
+    Private Sub SaveImageAsPng(ByVal imagefile As String, ByVal destinationfile As String)
 
 
         Try
 
             ' Dir$ returns an empty string when nothing matches, so only an existing file is
             ' deleted.
-            Dim newFile As String = Dir$(destin)
+            Dim newFile As String = Dir$(destinationfile)
             If newFile <> "" Then
                 Try
-                    Kill(destin)
+                    Kill(destinationfile)
                 Catch
                 End Try
             End If
-            Dim TryConvertImg As New Imgconverter(Me)
-            TryConvertImg.ConvertToImage(txt).Save(destin, System.Drawing.Imaging.ImageFormat.Png)
-            TryConvertImg.Dispose()
+            Dim converter As New Imgconverter(Me)
+            converter.ConvertToImage(imagefile).Save(destinationfile, System.Drawing.Imaging.ImageFormat.Png)
+            converter.Dispose()
         Catch
         End Try
 
@@ -96,7 +96,7 @@ Partial Public Class Form1
     ''' Same delete-then-write pattern as SaveImageAsPng, with DDS output. Failures leave no sign
     ''' beyond the missing or stale file.
     ''' </summary>
-    Private Sub ConvertImageToFile(ByVal texturefile As String, ByVal destinationfile As String)
+    Private Sub ConvertImageToFile(ByVal imagefile As String, ByVal destinationfile As String)
 
         Try
             Dim newFile As String = Dir$(destinationfile)
@@ -106,9 +106,9 @@ Partial Public Class Form1
                 Catch
                 End Try
             End If
-            Dim writefile As New Imgconverter(Me)
-            writefile.ConvertFile(texturefile, destinationfile, Direct3D.ImageFileFormat.Dds)
-            writefile.Dispose()
+            Dim converter As New Imgconverter(Me)
+            converter.ConvertFile(imagefile, destinationfile, Direct3D.ImageFileFormat.Dds)
+            converter.Dispose()
         Catch err As Exception
         End Try
     End Sub
@@ -117,11 +117,11 @@ Partial Public Class Form1
     ''' Feeds the converter command to a hidden shell through stdin. AutoFlush sends each line to
     ''' the shell immediately.
     ''' </summary>
-    Private Sub RunToolScript(ByVal textoPngimagetoTransformInTexture As String, ByVal texturefile As String, ByVal plyfile As String)
+    Private Sub RunToolScript(ByVal packageFile As String, ByVal entryName As String, ByVal targetFile As String)
 
         Try
-            Dim fi1 As Process = New Process()
-            With fi1.StartInfo
+            Dim toolShell As Process = New Process()
+            With toolShell.StartInfo
                 .FileName = Environ("ComSpec")
                 .CreateNoWindow = True
                 .RedirectStandardInput = True
@@ -129,21 +129,21 @@ Partial Public Class Form1
                 .RedirectStandardError = True
                 .UseShellExecute = False
             End With
-            fi1.Start()
+            toolShell.Start()
             Dim strCmd As String
             Dim strLine As String
             Dim strmstdin As StreamWriter
-            strmstdin = fi1.StandardInput
+            strmstdin = toolShell.StandardInput
             strmstdin.AutoFlush = True
             Dim rdrstdout As StreamReader
-            rdrstdout = fi1.StandardOutput
+            rdrstdout = toolShell.StandardOutput
             Dim rdrerrout As StreamReader
-            rdrerrout = fi1.StandardError
+            rdrerrout = toolShell.StandardError
             strCmd = ""
             strLine = ""
             strmstdin.WriteLine(_ddsFilePath & " " & Chr(34))
-            strmstdin.WriteLine(_ddsFilePath & Chr(34) & " " & Chr(34) & _appFolder & "tools\meshconv.exe" & Chr(34) & " " & Chr(34) & textoPngimagetoTransformInTexture & Chr(34) & " " & Chr(34) _
-        & texturefile & Chr(34) & " " & Chr(34) & plyfile & Chr(34))
+            strmstdin.WriteLine(_ddsFilePath & Chr(34) & " " & Chr(34) & _appFolder & "tools\meshconv.exe" & Chr(34) & " " & Chr(34) & packageFile & Chr(34) & " " & Chr(34) _
+        & entryName & Chr(34) & " " & Chr(34) & targetFile & Chr(34))
             strmstdin.WriteLine("EXIT")
             ' Blocks until a stdout line contains lowercase "exit" (the match is case-sensitive).
             ' If output ends first, ReadLine yields Nothing and the exception falls to the Catch.
@@ -159,16 +159,16 @@ Partial Public Class Form1
         DeleteTempFiles()
     End Sub
 
-    Private Sub CopyAndRunToolScript(ByVal modelImporter As String, ByVal externalModel As String, ByVal internalmodel As String)
+    Private Sub CopyAndRunToolScript(ByVal packageFile As String, ByVal sourceFile As String, ByVal entryName As String)
 
         Try
             ' Skipping this when the source already is the target keeps the Kill below from
             ' deleting the only copy. Case is ignored, as in Windows paths.
-            If Not String.Equals(externalModel, _appFolder & "media\meshes\" & internalmodel, StringComparison.OrdinalIgnoreCase) Then
+            If Not String.Equals(sourceFile, _appFolder & "media\meshes\" & entryName, StringComparison.OrdinalIgnoreCase) Then
 
-                If Dir$(_appFolder & "media\meshes\" & internalmodel) <> "" Then
+                If Dir$(_appFolder & "media\meshes\" & entryName) <> "" Then
                     Try
-                        Kill(_appFolder & "media\meshes\" & internalmodel)
+                        Kill(_appFolder & "media\meshes\" & entryName)
                     Catch
                     End Try
                 End If
@@ -176,12 +176,12 @@ Partial Public Class Form1
                 Try
                     ' A failed copy is ignored, and the tool still runs on whatever is in
                     ' media\meshes.
-                    FileCopy(externalModel, _appFolder & "media\meshes\" & internalmodel)
+                    FileCopy(sourceFile, _appFolder & "media\meshes\" & entryName)
                 Catch
                 End Try
             End If
-            Dim fi1 As Process = New Process()
-            With fi1.StartInfo
+            Dim toolShell As Process = New Process()
+            With toolShell.StartInfo
                 .FileName = Environ("ComSpec")
                 .CreateNoWindow = True
                 .RedirectStandardInput = True
@@ -189,21 +189,21 @@ Partial Public Class Form1
                 .RedirectStandardError = True
                 .UseShellExecute = False
             End With
-            fi1.Start()
+            toolShell.Start()
             Dim strCmd As String
             Dim strLine As String
             Dim strmstdin As StreamWriter
-            strmstdin = fi1.StandardInput
+            strmstdin = toolShell.StandardInput
             strmstdin.AutoFlush = True
             Dim rdrstdout As StreamReader
-            rdrstdout = fi1.StandardOutput
+            rdrstdout = toolShell.StandardOutput
             Dim rdrerrout As StreamReader
-            rdrerrout = fi1.StandardError
+            rdrerrout = toolShell.StandardError
             strCmd = ""
             strLine = ""
             strmstdin.WriteLine(_ddsFilePath & " " & Chr(34))
-            strmstdin.WriteLine(_ddsFilePath & Chr(34) & " " & Chr(34) & _appFolder & "tools\meshconv.exe" & Chr(34) & " " & Chr(34) & modelImporter & Chr(34) & " " & Chr(34) _
-        & internalmodel & Chr(34))
+            strmstdin.WriteLine(_ddsFilePath & Chr(34) & " " & Chr(34) & _appFolder & "tools\meshconv.exe" & Chr(34) & " " & Chr(34) & packageFile & Chr(34) & " " & Chr(34) _
+        & entryName & Chr(34))
             strmstdin.WriteLine("EXIT")
             Do Until strCmd.IndexOf("exit", 0, strCmd.Length) <> -1
                 strCmd = rdrstdout.ReadLine
